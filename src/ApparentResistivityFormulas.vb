@@ -37,6 +37,8 @@ Module ApparentResistivityFormulas
         '#MN<Xgr<xmn1#
         If Xgr < xmn2 And Xgr > xmn1 Then
             ' Boundary between M and N: with l = 0 this gives rk = (r1 + r2) / 2.
+            ' Here l is signed, positive towards N.
+            l = Xgr - Xpk
             Psi1 = 0.5 * (1 - ((k * 2 * l * (AB - MN)) / (MN * (4 * l + AB + MN))))
 
             Psi2 = 0.5 * ((1 + k) / (1 - k)) _
@@ -98,7 +100,7 @@ Module ApparentResistivityFormulas
         '#Xgr<amn#
         If Xgr < xab1 Then
             ' kp equals -k; here the whole array lies in r2, so r2 is the base value.
-            rk = r2 * (1 - kp * MO ^ 2 / (2 * l + MO) ^ 2)
+            rk = r2 * (1 + kp * MO ^ 2 / (2 * l + MO) ^ 2)
         End If
         '*******************************************************************
 

@@ -381,6 +381,7 @@ Partial Class FormBase
         '
         'DataGridView1
         '
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.tabpiket, Me.tabRkaj})
         Me.DataGridView1.Location = New System.Drawing.Point(6, 137)

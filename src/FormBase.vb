@@ -75,7 +75,7 @@ Public Class FormBase
 
     'Событие осуществяющее расчет на основе ввденных данных
     '----------------------------------------------------------------------
-    Private Sub btCalc_Click(sender As Object, e As EventArgs) Handles btCalc.Click
+    Private Sub btCalc_Click(sender As Object, e As EventArgs) Handles btCalc.Click, mnCalcCalc.Click
         Try
             'Объявление переменных расчета
             Dim i, N, M As Integer
@@ -170,9 +170,11 @@ Public Class FormBase
 
             End If
 
+            DataGridView1.Rows.Clear()
             DataProcess.DGVWrite(pk, DataGridView1, 0)
             DataProcess.DGVWrite(rk, DataGridView1, 1)
             'Рисуем график
+            RemoveHandler PicBox1.Paint, AddressOf graph1
             AddHandler PicBox1.Paint, AddressOf graph1
             ' Refresh forces a repaint so graph1 draws the new arrays.
             PicBox1.Refresh()

@@ -265,9 +265,8 @@ Public Class StatCalc
         Dim summa As Double = 0
 
         For i As Integer = 0 To Ninter - 1
-            ' An empty bin has a NaN mean, and NaN times a zero count is still NaN, so one empty
-            ' bin makes the result NaN.
-            res += ArrInter(i, 2) * ArrInter(i, 0)
+            ' Column 1 holds the bin's sum (its mean times its count), so an empty bin adds 0.
+            res += ArrInter(i, 1)
             summa += ArrInter(i, 0)
         Next
         Return res / summa

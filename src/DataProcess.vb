@@ -96,10 +96,9 @@ Module DataProcess
         Dim coef As Integer
         coef = If(DGV.AllowUserToAddRows = False, 1, 2)
 
-        ' The array holds Lm - coef + 1 values. Example: 5 leading filled rows give 5 values when
-        ' AllowUserToAddRows is False and 4 when it is True.
-        Dim ArrOut As Integer() = New Integer(Lm - coef) {}
-        For x = 0 To Lm - coef
+        ' The count stops at the first empty row, the new row included, so all Lm values are read.
+        Dim ArrOut As Integer() = New Integer(Lm - 1) {}
+        For x = 0 To Lm - 1
             ArrOut(x) = DGV.Rows(x).Cells(K).Value
         Next
         Return ArrOut
@@ -175,9 +174,7 @@ Module DataProcess
             If columns - columnsDGV > 0 Then
                 For x = 1 To columns - columnsDGV
                     DGV.Columns.Add("", "")
-                    ' ValueType is set on columns counted from index 0, not from the first added
-                    ' column.
-                    DGV.Columns(x - 1).ValueType = GetType(Double)
+                    DGV.Columns(columnsDGV + x - 1).ValueType = GetType(Double)
                 Next
             End If
         Else
@@ -209,7 +206,7 @@ Module DataProcess
             If columns - columnsDGV > 0 Then
                 For x = 1 To columns - columnsDGV
                     DGV.Columns.Add("", "")
-                    DGV.Columns(x).ValueType = GetType(Double)
+                    DGV.Columns(columnsDGV + x - 1).ValueType = GetType(Double)
                 Next
             End If
         Else
@@ -303,7 +300,7 @@ Module DataProcess
             For x = 1 To columnsin - columnsout
                 DGVout.Columns.Add("", "")
                 ' The new columns take the ValueType of the source columns with the same index.
-                DGVout.Columns(x - 1).ValueType = DGVin.Columns(x - 1).ValueType
+                DGVout.Columns(columnsout + x - 1).ValueType = DGVin.Columns(columnsout + x - 1).ValueType
 
             Next
         End If

@@ -240,6 +240,7 @@ Public Class FormBase
                 Next
                 System.IO.File.WriteAllText(FilePathSave, TextOut)
             End If
+            SaveFileDialog1.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("Неизвестная ошибка при сохранении", "Ошибка!", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -297,13 +298,15 @@ Public Class FormBase
             shYy = -StatCalc.MinArr(rk) * dyGrx - picH * 0.75
 
             'Рисование линий графика
-            For k = 0 To rk.GetLength(0) - 2
-                gr.DrawLine(New Pen(Color.Red, 2), CSng(pk(k) * dxGrx - shXx), CSng(-rk(k) * dyGrx - shYy), CSng(pk(k + 1) * dxGrx - shXx), CSng(-rk(k + 1) * dyGrx - shYy))
+            Using penLine As New Pen(Color.Red, 2), penTick As New Pen(Color.DarkBlue, 1)
+                For k = 0 To rk.GetLength(0) - 1
+                    If k < rk.GetLength(0) - 1 Then gr.DrawLine(penLine, CSng(pk(k) * dxGrx - shXx), CSng(-rk(k) * dyGrx - shYy), CSng(pk(k + 1) * dxGrx - shXx), CSng(-rk(k + 1) * dyGrx - shYy))
 
-                gr.FillEllipse(Brushes.DarkSlateBlue, CSng(pk(k) * dxGrx - shXx) - 3, CSng(-rk(k) * dyGrx - shYy) - 3, 6, 6)
+                    gr.FillEllipse(Brushes.DarkSlateBlue, CSng(pk(k) * dxGrx - shXx) - 3, CSng(-rk(k) * dyGrx - shYy) - 3, 6, 6)
 
-                gr.DrawLine(New Pen(Color.DarkBlue, 1), CSng(pk(k) * dxGrx - shXx), CSng(picH * 0.75) + 3, CSng(pk(k) * dxGrx - shXx), CSng(picH * 0.75) - 3)
-            Next
+                    gr.DrawLine(penTick, CSng(pk(k) * dxGrx - shXx), CSng(picH * 0.75) + 3, CSng(pk(k) * dxGrx - shXx), CSng(picH * 0.75) - 3)
+                Next
+            End Using
 
             ' This vertical mark at the boundary runs below the axis, from 0.95·H up to 0.75·H.
             gr.DrawLine(New Pen(Color.Black, 1), CSng(Xgr * dxGrx - shXx), CSng(picH * 0.95), CSng(Xgr * dxGrx - shXx), CSng(picH * 0.75))
@@ -367,6 +370,7 @@ Public Class FormBase
             End If
 
         Catch
+            MessageBox.Show("Неизвестная ошибка при сохранении", "Ошибка!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     '----------------------------------------------------------------------
@@ -389,7 +393,7 @@ Public Class FormBase
                     MyReader.TextFieldType = FileIO.FieldType.Delimited
                     ' TextFieldParser skips blank lines, so a field saved empty shifts every later
                     ' value up one line. The last ReadFields then returns Nothing and indexing it
-                    ' throws into the empty Catch, leaving the boxes already filled in place.
+                    ' throws into the Catch, which reports the error; the boxes already filled stay.
                     MyReader.SetDelimiters(" ") 'Задания разделителя
                     Dim dostyt As String
                     ' Only the first space-separated field of each line is kept, so any text after
@@ -416,6 +420,7 @@ Public Class FormBase
             End If
 
         Catch
+            MessageBox.Show("Неизвестная ошибка при открытии", "Ошибка!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

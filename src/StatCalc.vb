@@ -75,10 +75,9 @@ Public Class StatCalc
                 If Arr1(i) >= min + ShagInt * j And Arr1(i) < min + ShagInt * (j + 1) Then
                     n += 1
                     summa += Arr1(i)
-                End If
-                ' The maximum equals the upper edge of the last bin and would fail the half-open
-                ' test, so it is added to the last bin here.
-                If j = Ninter - 1 And Arr1(i) = max Then
+                ElseIf j = Ninter - 1 And Arr1(i) = max Then
+                    ' The maximum equals the upper edge of the last bin and would fail the half-open
+                    ' test, so it is added to the last bin here, unless rounding already put it there.
                     n += 1
                     summa += Arr1(i)
                 End If
@@ -119,8 +118,7 @@ Public Class StatCalc
                 If Arr1(i) >= min + ShagInt * j And Arr1(i) < min + ShagInt * (j + 1) Then
                     n += 1
                     summa += Arr1(i)
-                End If
-                If j = Ninter - 1 And Arr1(i) = max Then
+                ElseIf j = Ninter - 1 And Arr1(i) = max Then
                     n += 1
                     summa += Arr1(i)
                 End If
@@ -157,8 +155,7 @@ Public Class StatCalc
                 If Arr1(i) >= min + ShagInt * j And Arr1(i) < min + ShagInt * (j + 1) Then
                     n += 1
                     summa += Arr1(i)
-                End If
-                If j = Ninter - 1 And Arr1(i) = max Then
+                ElseIf j = Ninter - 1 And Arr1(i) = max Then
                     n += 1
                     summa += Arr1(i)
                 End If

@@ -177,6 +177,8 @@ Module FormBaseTests
             Check.Equal("50", f.SpacingABBox.Text, "AM")
             Check.Equal("52", f.PicketCountBox.Text, "stations")
             Check.IsTrue(f.RadioButton2.Checked, "three-electrode layout")
+            Dim box = Dialogs.Answering(Sub() f.mnFileSaveMod.PerformClick(), IO.Path.Combine(path, "model.mod"))
+            Check.Equal("Неизвестная ошибка при сохранении", Dialogs.MessageText(box), "model saved into a file")
         End Using
     End Sub
 

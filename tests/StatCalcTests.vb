@@ -37,6 +37,12 @@ Module StatCalcTests
         Dim i = StatCalc.CalcArrOnInterI(a, 3)
         Check.Equal("1 4 7 10", i(0, 5) & " " & i(1, 5) & " " & i(2, 5) & " " & i(2, 6), "edges")
         Check.Equal(1.0, StatCalc.CalcArrOnInter(a, 3)(2, 0), "maximum in the last interval")
+        ' From 0.1 to 0.3 in thirds the last upper edge rounds to 0.30000000000000004, above the
+        ' maximum, which still counts once.
+        Dim r = {0.1, 0.2, 0.3}
+        For Each h In {StatCalc.CalcArrOnInter(r, 0.3, 0.1, 3), StatCalc.CalcArrOnInter(r, 3), StatCalc.CalcArrOnInterI(r, 3)}
+            Check.Equal("1 1 1", h(0, 0) & " " & h(1, 0) & " " & h(2, 0), "counts with a rounded last edge")
+        Next
         Check.Near(13 / 3, StatCalc.WeightedMean(a, 10, 1, 3), 0.000000001, "weighted mean with an empty interval")
         Check.Near(13 / 3, StatCalc.WeightedMean({2.0, 1.0}, {1.5, 10.0}), 0.000000001, "weighted mean of counts and means")
     End Sub

@@ -104,13 +104,13 @@ Module DataProcess
         Return ArrOut
 
     End Function
-    Function DGVRead(ByVal DGV As DataGridView, ByVal K As Integer, ByVal Rqaun As Integer) As Double()
+    Function DGVRead(ByVal DGV As DataGridView, ByVal K As Integer, ByVal Nrows As Integer) As Double()
         ' Функция читает n-ое количество строк из DGV в колонку-вектор 
         '  пустые строки заносятся в массив как значение NaN, в расчет берется заданное количество строк
-        Dim ArrOut As Double() = New Double(Rqaun - 1) {}
-        ' Exactly Rqaun rows are read, with no check for blanks, so Rqaun must not exceed
+        Dim ArrOut As Double() = New Double(Nrows - 1) {}
+        ' Exactly Nrows rows are read, with no check for blanks, so Nrows must not exceed
         ' RowCount.
-        For x = 0 To Rqaun - 1
+        For x = 0 To Nrows - 1
             If IsDBNull(DGV.Rows(x).Cells(K).Value) = True Then
                 ArrOut(x) = Double.NaN
             Else
@@ -141,7 +141,7 @@ Module DataProcess
         Next
         Return ArrOut
     End Function
-    Function DGVReadС(ByVal DGV As DataGridView, ByVal Cstart As Integer, ByVal Cstop As Integer) As Double(,)
+    Function DGVReadC(ByVal DGV As DataGridView, ByVal Cstart As Integer, ByVal Cstop As Integer) As Double(,)
         ' Функция читает cтолбцы начиная с Cstart по Cstop   
         Dim rows As Integer = DGV.RowCount
         Dim columns As Integer = Cstop - Cstart + 1 ' количество столбцов

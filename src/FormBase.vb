@@ -347,7 +347,7 @@ Public Class FormBase
     'Сохранения всех устаноки расчета
     Private Sub mnFileSaveMod_Click(sender As Object, e As EventArgs) Handles mnFileSaveMod.Click
         Try
-            Dim TextOut, dostyt As String
+            Dim TextOut, layoutCode As String
             Dim path As String
 
             path = Application.StartupPath.ToString
@@ -358,15 +358,15 @@ Public Class FormBase
 
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim FilePathSave As String = SaveFileDialog1.FileName
-                dostyt = ""
-                If RadioButton1.Checked = True Then dostyt = "S"
-                If RadioButton2.Checked = True Then dostyt = "T"
-                If RadioButton3.Checked = True Then dostyt = "U"
+                layoutCode = ""
+                If RadioButton1.Checked = True Then layoutCode = "S"
+                If RadioButton2.Checked = True Then layoutCode = "T"
+                If RadioButton3.Checked = True Then layoutCode = "U"
 
                 ' The model file holds nine lines in a fixed order: start, step, count, R1, R2,
                 ' boundary, AB or AM, MN, then the layout code S, T or U. The reads in
                 ' mnFileOpemMod_Click depend on this exact order.
-                System.IO.File.WriteAllText(FilePathSave, StartXBox.Text & vbNewLine & tbStep.Text & vbNewLine & PicketCountBox.Text & vbNewLine & ResistanceR1Box.Text & vbNewLine & ResistanceR2Box.Text & vbNewLine & BoundaryXBox.Text & vbNewLine & SpacingABBox.Text & vbNewLine & SpacingMNBox.Text & vbNewLine & dostyt)
+                System.IO.File.WriteAllText(FilePathSave, StartXBox.Text & vbNewLine & tbStep.Text & vbNewLine & PicketCountBox.Text & vbNewLine & ResistanceR1Box.Text & vbNewLine & ResistanceR2Box.Text & vbNewLine & BoundaryXBox.Text & vbNewLine & SpacingABBox.Text & vbNewLine & SpacingMNBox.Text & vbNewLine & layoutCode)
             End If
 
         Catch
@@ -395,7 +395,7 @@ Public Class FormBase
                     ' value up one line. The last ReadFields then returns Nothing and indexing it
                     ' throws into the Catch, which reports the error; the boxes already filled stay.
                     MyReader.SetDelimiters(" ") 'Задания разделителя
-                    Dim dostyt As String
+                    Dim layoutCode As String
                     ' Only the first space-separated field of each line is kept, so any text after
                     ' a space is dropped.
                     StartXBox.Text = MyReader.ReadFields()(0)
@@ -406,14 +406,14 @@ Public Class FormBase
                     BoundaryXBox.Text = MyReader.ReadFields()(0)
                     SpacingABBox.Text = MyReader.ReadFields()(0)
                     SpacingMNBox.Text = MyReader.ReadFields()(0)
-                    dostyt = MyReader.ReadFields()(0)
+                    layoutCode = MyReader.ReadFields()(0)
 
                     ' An unknown layout code leaves the current layout selected.
-                    If dostyt = "S" Then
+                    If layoutCode = "S" Then
                         RadioButton1.Checked = True
-                    ElseIf dostyt = "T" Then
+                    ElseIf layoutCode = "T" Then
                         RadioButton2.Checked = True
-                    ElseIf dostyt = "U" Then
+                    ElseIf layoutCode = "U" Then
                         RadioButton3.Checked = True
                     End If
                 End Using

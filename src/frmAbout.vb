@@ -19,7 +19,7 @@ Public Class frmAbout
 
     End Sub
 
-    Private Sub frmAbout1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.MaximizeBox = False
         LabelApp.Text = "ElectroProfV"
         LabelVersion.Text = String.Format("Версия {0}", "1.0.")

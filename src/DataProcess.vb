@@ -52,8 +52,6 @@ Module DataProcess
         ' Функция читает n-ое количество строк из DGV в колонку-вектор 
         'пустые строки в расчет не берутся
         Dim rows As Integer = DGV.RowCount
-        Dim columns As Integer = DGV.ColumnCount
-        Dim Lm1 As Integer = 0 ' количество пустых строк
         Dim Lm As Integer = rows ' количество заполненных строк в ДГВ
         Dim coef As Integer
         ' With AllowUserToAddRows the last grid row is the empty new-row placeholder, so the
@@ -85,16 +83,11 @@ Module DataProcess
         ' Функция читает n-ое количество строк из DGV в колонку-вектор 
         'пустые строки в расчет не берутся
         Dim rows As Integer = DGV.RowCount
-        Dim columns As Integer = DGV.ColumnCount
-        Dim Lm1 As Integer = 0 ' количество пустых строк
         Dim Lm As Integer
         For y = 0 To rows - 1
             If IsDBNull(DGV.Rows(y).Cells(K).Value) = False And IsNothing(DGV.Rows(y).Cells(K).Value) = False Then Lm += 1 Else Exit For
 
         Next
-
-        Dim coef As Integer
-        coef = If(DGV.AllowUserToAddRows = False, 1, 2)
 
         ' The count stops at the first empty row, the new row included, so all Lm values are read.
         Dim ArrOut As Integer() = New Integer(Lm - 1) {}
@@ -122,7 +115,6 @@ Module DataProcess
     Function DGVReadD(ByVal DGV As DataGridView, ByVal K As Integer) As DateTime()
 
         Dim rows As Integer = DGV.RowCount
-        Dim columns As Integer = DGV.ColumnCount
         Dim Lm1 As Integer = rows
         Dim coef As Integer = If(DGV.AllowUserToAddRows = False, 1, 2)
         Dim y As Integer
@@ -449,7 +441,7 @@ Module DataProcess
         Catch ex As Exception
             ' Any failure, such as a bad connection string or SQL, is shown to the user and
             ' reported as False.
-            MessageBox.Show(ex.Message.ToString, "Ошибка", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Ошибка", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
     End Function

@@ -226,7 +226,7 @@ Public Class FormBase
             SaveFileDialog1.Filter = "Text (*.txt)|*.txt|Все файлы|*.*"
             SaveFileDialog1.FilterIndex = 0
 
-            path = Application.StartupPath.ToString
+            path = Application.StartupPath
             SaveFileDialog1.InitialDirectory = path
 
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -347,10 +347,10 @@ Public Class FormBase
     'Сохранения всех устаноки расчета
     Private Sub mnFileSaveMod_Click(sender As Object, e As EventArgs) Handles mnFileSaveMod.Click
         Try
-            Dim TextOut, layoutCode As String
+            Dim layoutCode As String
             Dim path As String
 
-            path = Application.StartupPath.ToString
+            path = Application.StartupPath
             Dim SaveFileDialog1 As New SaveFileDialog()
             SaveFileDialog1.Filter = "Filter (*.mod)|*.mod|Text (*.txt)|*.txt|Все файлы|*.*"
             SaveFileDialog1.FilterIndex = 0
@@ -380,7 +380,7 @@ Public Class FormBase
         Try
             Dim path As String
 
-            path = Application.StartupPath.ToString
+            path = Application.StartupPath
             Dim OpenFileDialog1 As New OpenFileDialog
             OpenFileDialog1.Filter = "Filter (*.mod)|*.mod|Text (*.txt)|*.txt|Все файлы|*.*"
             OpenFileDialog1.FilterIndex = 0

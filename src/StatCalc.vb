@@ -4,7 +4,6 @@ Public Class StatCalc
         For i As Integer = 0 To Arr1.Length - 1
             summa += Arr1(i)
         Next
-        Dim N As Integer = Arr1.GetLength(0)
         ' An empty array gives 0 / 0, which is NaN.
         Return summa / Arr1.GetLength(0)
     End Function
@@ -14,7 +13,6 @@ Public Class StatCalc
         For i As Integer = 0 To Arr1.Length - 1
             total += Arr1(i)
         Next
-        Dim N As Integer = Arr1.GetLength(0)
         Return total
     End Function
 
@@ -214,7 +212,7 @@ Public Class StatCalc
         Dim srednee As Double = SredArif(Arr1)
         ' This deviation comes from the n - 1 variance, while the moment sum below is divided by
         ' n.
-        Dim SqrtOtkl As Double = ElectpoProfV.StatCalc.StandardDeviation(Arr1)
+        Dim SqrtOtkl As Double = StandardDeviation(Arr1)
         For i As Integer = 0 To Arr1.Length - 1
             res += (Arr1(i) - srednee) ^ 3
         Next
@@ -232,7 +230,7 @@ Public Class StatCalc
     Public Shared Function Ekscess(ByVal Arr1() As Double) As Double
         Dim res As Double = 0
         Dim srednee As Double = SredArif(Arr1)
-        Dim SqrtOtkl As Double = ElectpoProfV.StatCalc.StandardDeviation(Arr1)
+        Dim SqrtOtkl As Double = StandardDeviation(Arr1)
         For i As Integer = 0 To Arr1.Length - 1
             res += (Arr1(i) - srednee) ^ 4
         Next
@@ -256,8 +254,7 @@ Public Class StatCalc
                                   ByVal max As Double, _
                                   ByVal min As Double, _
                                   ByVal Ninter As Integer) As Double
-        Dim ArrInter(Ninter - 1, 4) As Double
-        ArrInter = ElectpoProfV.StatCalc.CalcArrOnInter(Arr1, max, min, Ninter)
+        Dim ArrInter As Double(,) = CalcArrOnInter(Arr1, max, min, Ninter)
         Dim res As Double = 0
         Dim summa As Double = 0
 
@@ -272,7 +269,6 @@ Public Class StatCalc
     Public Shared Function Covariance(ByVal Arr1() As Double, _
                                ByVal Arr2() As Double) As Double
         Dim N As Integer = Arr1.Length
-        Dim K As Integer = Arr2.Length
         Dim res As Double = 0
         For i As Integer = 0 To N - 1
             res += Arr1(i) * Arr2(i)
